@@ -1,0 +1,146 @@
+Option Explicit On
+Option Strict On
+
+
+Namespace RenraLia
+Public Class frmFWUpdate
+
+    Private WithEvents _commandExecutor As CommandExecutor = New CommandExecutor()
+    Private _done As Boolean = False
+
+    Private Delegate Sub OutputCallback(output As String)
+
+    Private Sub _commandExecutor_OutputRead(output As String) Handles _commandExecutor.OutputRead
+        ' OutputDataReceived fires on a worker thread, so each line is marshalled to the UI thread
+        ' before any control is touched.
+        Me.Invoke(New OutputCallback(AddressOf MyCustomCommand), output)
+    End Sub
+
+
+    Private Sub MyCustomCommand(output As String)
+        tbresult.Text = tbresult.Text & output & vbCrLf
+        If output IsNot Nothing AndAlso output.StartsWith("PROGRESS:") Then
+            ' Success is judged by this flag, so an exit with no progress line counts as a
+            ' failure.
+            _done = True
+            ' A line such as "PROGRESS:42 %" gives args(1) = "42 %" and corri(0) = "42", so the
+            ' bar shows 42 of its default maximum of 100.
+            Dim args() As String = Split(output, ":", -1)
+            Dim corri() As String = Split(args(1), " ", -1)
+            Dim nummy As Integer = CInt(corri(0))
+            pbFirmware.Value = nummy
+            lblResponse.Text = "Uploading firmware, please wait..."
+        End If
+        ' The executor sends this marker once it finds the process has exited; the real exit code
+        ' is not read.
+        If output = "EXIT_CODE:0" Then
+
+            If _done Then
+                lblResponse.Text = "Firmware successfully loaded."
+                cmdCancel.Enabled = True
+                cmdCancel.Text = "&OK"
+            Else
+                lblResponse.Text = "Firmware update failed..."
+                cmdCancel.Text = "Start Update"
+                cmdCancel.Enabled = True
+                pbFirmware.Value = 0
+            End If
+
+        End If
+    End Sub
+
+    Private Sub cmdCancel_Click(sender As System.Object, e As System.EventArgs) Handles cmdCancel.Click
+        If Not System.IO.File.Exists(txtBinFile.Text) Then
+            MsgBox("You must select a firmware file to upload!", MsgBoxStyle.Exclamation, "No firmware.")
+            Return
+        End If
+        ' The button text holds the state: after a successful run it reads "&OK", and a click
+        ' closes the form.
+        If cmdCancel.Text = "Start Update" Then
+            cmdCancel.Enabled = False
+            lblResponse.Text = "Starting..."
+            pbFirmware.Value = 0
+            ' The file path is quoted so that spaces in it survive, and the image is written at
+            ' offset 0x10000.
+            _commandExecutor.Execute(Application.StartupPath & "/bins/host_win32/esptool.exe", "--chip esp32 --port " & cmbPorts.Text & " write_flash 0x10000 """ & txtBinFile.Text & """")
+        Else
+            Me.Close()
+        End If
+
+
+    End Sub
+
+    Private Sub frmFWUpdate_Load(sender As System.Object, e As System.EventArgs) Handles MyBase.Load
+        refresh_comports()
+    End Sub
+
+
+    Private Sub cmdRefresh_Click(sender As System.Object, e As System.EventArgs) Handles cmdRefresh.Click
+        refresh_comports()
+    End Sub
+
+    Private Sub refresh_comports()
+        On Error Resume Next
+        cmbPorts.Items.Clear()
+        For Each Comport As String In My.Computer.Ports.SerialPortNames
+            Me.cmbPorts.Items.Add(Comport)
+        Next
+        If cmbPorts.Items.Count > 0 Then cmbPorts.SelectedIndex = 0
+    End Sub
+
+    Private Sub cmdOpenBin_Click(sender As System.Object, e As System.EventArgs) Handles cmdOpenBin.Click
+        Dim blah As New OpenFileDialog
+        blah.Filter = "Firmware Binary (*.bin)|*.bin"
+        blah.ShowDialog()
+        ' A cancelled dialog leaves FileName empty, which the File.Exists check in cmdCancel_Click
+        ' rejects.
+        txtBinFile.Text = blah.FileName
+    End Sub
+
+    Public Class CommandExecutor : Implements IDisposable
+        Public Event OutputRead(output As String)
+        Private WithEvents _process As Process
+        Private _disposed As Boolean = False
+        Public Sub Execute(filePath As String, arguments As String)
+            If _process IsNot Nothing Then Throw New Exception("Another command is executing!")
+            _process = New Process
+            _process.StartInfo.FileName = filePath
+            _process.StartInfo.CreateNoWindow = True
+            _process.StartInfo.Arguments = arguments
+            _process.StartInfo.UseShellExecute = False
+            _process.StartInfo.RedirectStandardInput = True
+            _process.StartInfo.RedirectStandardOutput = True
+            _process.Start()
+            _process.BeginOutputReadLine()
+        End Sub
+        Private Sub _process_OutputDataReceived(sender As Object, e As DataReceivedEventArgs) Handles _process.OutputDataReceived
+            ' The exit marker goes out before the line that carried it, and clearing _process lets
+            ' Execute run again.
+            If _process.HasExited Then
+                _process.Dispose()
+                _process = Nothing
+                RaiseEvent OutputRead("EXIT_CODE:0")
+            End If
+            RaiseEvent OutputRead(e.Data)
+        End Sub
+        Protected Overridable Sub Dispose(disposing As Boolean)
+            If Not _disposed Then
+                If disposing Then
+                    If _process IsNot Nothing Then
+                        _process.Kill()
+                        _process.Dispose()
+                        _process = Nothing
+                    End If
+                End If
+            End If
+            _disposed = True
+        End Sub
+        Public Sub Dispose() Implements IDisposable.Dispose
+            Dispose(True)
+            GC.SuppressFinalize(Me)
+        End Sub
+    End Class
+
+End Class
+
+End Namespace
