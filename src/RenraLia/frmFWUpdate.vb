@@ -115,8 +115,9 @@ Public Class frmFWUpdate
         End Sub
         Private Sub _process_OutputDataReceived(sender As Object, e As DataReceivedEventArgs) Handles _process.OutputDataReceived
             ' The exit marker goes out before the line that carried it, and clearing _process lets
-            ' Execute run again.
-            If _process.HasExited Then
+            ' Execute run again. The end of the output (e.Data Nothing) counts as the exit, which may
+            ' not be seen yet then.
+            If e.Data Is Nothing OrElse _process.HasExited Then
                 _process.Dispose()
                 _process = Nothing
                 RaiseEvent OutputRead("EXIT_CODE:0")

@@ -85,7 +85,7 @@ Public Class frmFWUpdate
             Exit Sub
         End If
 
-        Dim tch As String = CStr(txtFilename.Tag)
+        Dim tch As String = """"
         FWFilename = txtFilename.Text
 
         If radComPort.Checked Then
@@ -161,11 +161,10 @@ Public Class frmFWUpdate
 
     Private Sub UploadFileUI(ByVal FWFilename As String, ByVal UpdateURL As String)
         lblResponse.Text = "Sending Command1..."
-        Dim ary() As String = Split(UpdateURL, ".")
         Dim FI As New FileInfo(FWFilename)
 
         ' Web UI files are posted to /upload, and firmware goes to /update.
-        Dim putUrl = "http://" & ary(0) & "/upload"
+        Dim putUrl = "http://" & UpdateURL & "/upload"
         Try
             WC.UploadFileAsync(New Uri(putUrl), "POST", FWFilename)
         Catch ex As System.Net.WebException
@@ -238,10 +237,9 @@ Public Class frmFWUpdate
 
     Private Sub UploadFile(ByVal FWFilename As String, ByVal UpdateURL As String)
         lblResponse.Text = "Updating Firmware..."
-        Dim ary() As String = Split(UpdateURL, ".")
         Dim FI As New FileInfo(FWFilename)
 
-        Dim putUrl = "http://" & ary(0) & "/update"
+        Dim putUrl = "http://" & UpdateURL & "/update"
         Try
             WC.UploadFileAsync(New Uri(putUrl), "POST", FWFilename)
         Catch ex As System.Net.WebException
@@ -251,16 +249,15 @@ Public Class frmFWUpdate
     End Sub
 
     Public Sub UploadFile2(ByVal FWFilename As String, ByVal UpdateURL As String)
-        Dim ary() As String = Split(UpdateURL, ".")
         Dim filepath As String = FWFilename
         ' ".bin" is appended to the file name, so "fw.bin" is sent as "/upload/fw.bin.bin".
         Dim FileName As String = "/upload/" & IO.Path.GetFileName(FWFilename) & ".bin"
         Dim fieldName = "/update?file=" & IO.Path.GetFileName(FWFilename) & ".bin"
         Dim posturl As String
         If Not IsWebUI Then
-            posturl = "http://" & ary(0) & "/update"
+            posturl = "http://" & UpdateURL & "/update"
         Else
-            posturl = "http://" & ary(0) & "/upload"
+            posturl = "http://" & UpdateURL & "/upload"
         End If
 
         Dim FI As New FileInfo(filepath)
@@ -532,13 +529,14 @@ Public Class frmFWUpdate
         End Sub
 
         ''' <summary>
-        ''' The flasher has exited. This clears _process so Execute can run again, and raises a
-        ''' synthetic "Flash Complete" before forwarding the final line. At end of stream that final
-        ''' line's e.Data is Nothing, which is why ProcessOutputLine guards against Nothing.
+        ''' The flasher has exited, or its output has ended. This clears _process so Execute can run
+        ''' again, and raises a synthetic "Flash Complete" before forwarding the final line. At end of
+        ''' stream that final line's e.Data is Nothing, which is why ProcessOutputLine guards against
+        ''' Nothing; the exit may not be seen yet then, so the end of stream counts as the exit.
         ''' </summary>
         Private Sub OutputDataReceived(sender As Object, e As DataReceivedEventArgs) Handles _process.OutputDataReceived
 
-            If _process.HasExited Then
+            If e.Data Is Nothing OrElse _process.HasExited Then
                 _process.Dispose()
                 _process = Nothing
 

@@ -1,0 +1,90 @@
+Public Class SerialFlashTests
+    ' The stand-in keeps the board's flash for each port as one file in the folder "flash" beside it.
+    Private Shared Function FlashOf(flasherFolder As String) As Byte()
+        Return File.ReadAllBytes(Directory.GetFiles(Path.Combine(Application.StartupPath, flasherFolder, "flash")).Single())
+    End Function
+
+    Private Shared Sub EraseFlash(flasherFolder As String)
+        Dim folder As String = Path.Combine(Application.StartupPath, flasherFolder, "flash")
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowFlashesFirmwareThroughDsux()
+        EraseFlash("FW")
+        Dim firmware As String = TempFile("fw one.hex", 4000)
+        Dim form As SYBENEX.frmFWUpdate = Open(Of SYBENEX.frmFWUpdate)()
+        Find(Of TextBox)(form, "txtFilename").Text = firmware
+        Find(Of Button)(form, "cmdStart").PerformClick()
+
+        Dim response As Label = Find(Of Label)(form, "lblResponse")
+        Assert.True(WaitFor(Function() response.Text.StartsWith("Success") OrElse response.Text.StartsWith("Failed")))
+        Assert.Equal("Success! Please cycle power on your board.", response.Text)
+        Assert.Equal(100, Find(Of ProgressBar)(form, "pbFirmware").Value)
+        Assert.Contains("SC_100|", Find(Of TextBox)(form, "tbresult").Text)
+        Assert.Equal(File.ReadAllBytes(firmware), FlashOf("FW").Take(4000))
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowFailsWhenDsuxGivesNoProgress()
+        Dim form As SYBENEX.frmFWUpdate = Open(Of SYBENEX.frmFWUpdate)()
+        Find(Of TextBox)(form, "txtFilename").Text = TempFile("empty.hex", 0)
+        Find(Of Button)(form, "cmdStart").PerformClick()
+
+        Dim response As Label = Find(Of Label)(form, "lblResponse")
+        Assert.True(WaitFor(Function() response.Text.StartsWith("Success") OrElse response.Text.StartsWith("Failed")))
+        Assert.Equal("Failed!.. see resuts window", response.Text)
+        Assert.True(Find(Of Button)(form, "cmdStart").Enabled)
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub MainWindowRefusesWithoutFileOrPort()
+        Dim form As SYBENEX.frmFWUpdate = Open(Of SYBENEX.frmFWUpdate)()
+        Dim start As Button = Find(Of Button)(form, "cmdStart")
+        Find(Of TextBox)(form, "txtFilename").Text = "/no/such/firmware.hex"
+        Assert.Equal("Error", ClickThrough(start))
+
+        Find(Of TextBox)(form, "txtFilename").Text = TempFile("fw.hex", 10)
+        Find(Of ComboBox)(form, "cmbPorts").Items.Clear()
+        Assert.Equal("Select Com Port!", ClickThrough(start))
+        Assert.True(start.Enabled)
+        form.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub DialogFlashesBinThroughEsptoolAndOkCloses()
+        EraseFlash("bins/host_win32")
+        Dim firmware As String = TempFile("fw.bin", 4000)
+        Dim dialog As RenraLia.frmFWUpdate = Open(Of RenraLia.frmFWUpdate)()
+        Assert.Equal(My.Computer.Ports.SerialPortNames, Find(Of ComboBox)(dialog, "cmbPorts").Items.Cast(Of String)())
+        Find(Of TextBox)(dialog, "txtBinFile").Text = firmware
+        Dim button As Button = Find(Of Button)(dialog, "cmdCancel")
+        button.PerformClick()
+
+        Dim response As Label = Find(Of Label)(dialog, "lblResponse")
+        Assert.True(WaitFor(Function() button.Enabled))
+        Assert.Equal("Firmware successfully loaded.", response.Text)
+        Assert.Equal("&OK", button.Text)
+        Assert.Equal(100, Find(Of ProgressBar)(dialog, "pbFirmware").Value)
+        Assert.Equal(File.ReadAllBytes(firmware), FlashOf("bins/host_win32").Skip(&H10000))
+
+        button.PerformClick()
+        Assert.True(dialog.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub DialogFailsWithoutProgressAndRefusesWithoutFile()
+        Dim dialog As RenraLia.frmFWUpdate = Open(Of RenraLia.frmFWUpdate)()
+        Dim button As Button = Find(Of Button)(dialog, "cmdCancel")
+        Assert.Equal("No firmware.", ClickThrough(button))
+
+        Find(Of TextBox)(dialog, "txtBinFile").Text = TempFile("empty.bin", 0)
+        button.PerformClick()
+        Assert.True(WaitFor(Function() button.Enabled))
+        Assert.Equal("Firmware update failed...", Find(Of Label)(dialog, "lblResponse").Text)
+        Assert.Equal("Start Update", button.Text)
+        dialog.Dispose()
+    End Sub
+End Class
