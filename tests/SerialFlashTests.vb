@@ -1,12 +1,15 @@
 Public Class SerialFlashTests
     ' The stand-in keeps the board's flash for each port as one file in the folder "flash" beside it.
+    Private Shared Function FlashFolder(flasherFolder As String) As String
+        Return Path.Combine(Application.StartupPath, flasherFolder, "flash")
+    End Function
+
     Private Shared Function FlashOf(flasherFolder As String) As Byte()
-        Return File.ReadAllBytes(Directory.GetFiles(Path.Combine(Application.StartupPath, flasherFolder, "flash")).Single())
+        Return File.ReadAllBytes(Directory.GetFiles(FlashFolder(flasherFolder)).Single())
     End Function
 
     Private Shared Sub EraseFlash(flasherFolder As String)
-        Dim folder As String = Path.Combine(Application.StartupPath, flasherFolder, "flash")
-        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        If Directory.Exists(FlashFolder(flasherFolder)) Then Directory.Delete(FlashFolder(flasherFolder), True)
     End Sub
 
     <Fact>
