@@ -59,10 +59,15 @@ Public Class NetworkFlashTests
     End Sub
 
     <Fact>
-    Public Sub WebRequestFailsWhereNothingListensAndRefusesWithoutAddress()
+    Public Sub WebRequestFailsWhereNothingListensOrTheBoardRefusesAndRefusesWithoutAddress()
         Dim form As SYBENEX.frmFWUpdate = OpenForNetwork(TempFile("fw.hex", 100))
         Dim start As Button = Find(Of Button)(form, "cmdStart")
         Find(Of TextBox)(form, "txtIP").Text = "127.0.0.1:" & FreePort()
+        start.PerformClick()
+        Assert.Equal("Failed! Please re-check IP Address.", Find(Of Label)(form, "lblResponse").Text)
+
+        ' With a slash after the address the board gets "//update" and answers 404.
+        Find(Of TextBox)(form, "txtIP").Text = address & "/"
         start.PerformClick()
         Assert.Equal("Failed! Please re-check IP Address.", Find(Of Label)(form, "lblResponse").Text)
 
@@ -83,6 +88,11 @@ Public Class NetworkFlashTests
         Dim response As Label = Find(Of Label)(form, "lblResponse")
         Assert.True(WaitFor(Function() response.Text = "Please cyle power on your board."))
         Assert.Equal(File.ReadAllBytes(firmware), Stored("/update", "fw.hex"))
+
+        Find(Of TextBox)(form, "txtIP").Text = "127.0.0.1:" & FreePort()
+        Find(Of Button)(form, "cmdStart").PerformClick()
+        Assert.True(WaitFor(Function() Find(Of Button)(form, "cmdStart").Enabled))
+        Assert.Equal("Failed! Please re-check IP Address.", response.Text)
         form.Dispose()
     End Sub
 

@@ -12,6 +12,21 @@ Public Class SerialFlashTests
         If Directory.Exists(FlashFolder(flasherFolder)) Then Directory.Delete(FlashFolder(flasherFolder), True)
     End Sub
 
+    ' Runs pkill or pgrep on the flasher's command line; pgrep exits with 0 only while one runs.
+    Private Shared Function OnFlasher(command As String, name As String) As Integer
+        Using tool As Process = Process.Start("/usr/bin/" & command, "-f " & name)
+            tool.WaitForExit()
+            Return tool.ExitCode
+        End Using
+    End Function
+
+    ' Starts a flash that takes seconds and waits for its first progress line.
+    Private Shared Sub StartLongFlash(form As Form, fileBox As String, button As String, progress As String)
+        Find(Of TextBox)(form, fileBox).Text = TempFile("long.bin", 40000)
+        Find(Of Button)(form, button).PerformClick()
+        Assert.True(WaitFor(Function() Find(Of TextBox)(form, "tbresult").Text.Contains(progress)))
+    End Sub
+
     <Fact>
     Public Sub MainWindowFlashesFirmwareThroughDsux()
         EraseFlash("FW")
@@ -30,15 +45,21 @@ Public Class SerialFlashTests
     End Sub
 
     <Fact>
-    Public Sub MainWindowFailsWhenDsuxGivesNoProgress()
+    Public Sub MainWindowFailsWhenDsuxFailsOrGivesNoProgress()
         Dim form As SYBENEX.frmFWUpdate = Open(Of SYBENEX.frmFWUpdate)()
-        Find(Of TextBox)(form, "txtFilename").Text = TempFile("empty.hex", 0)
-        Find(Of Button)(form, "cmdStart").PerformClick()
-
+        Dim start As Button = Find(Of Button)(form, "cmdStart")
         Dim response As Label = Find(Of Label)(form, "lblResponse")
-        Assert.True(WaitFor(Function() response.Text.StartsWith("Success") OrElse response.Text.StartsWith("Failed")))
+        ' The flasher stops with an error after some progress.
+        StartLongFlash(form, "txtFilename", "cmdStart", "SC_")
+        OnFlasher("pkill", "DSUX_4.exe")
+        Assert.True(WaitFor(Function() start.Enabled))
         Assert.Equal("Failed!.. see resuts window", response.Text)
-        Assert.True(Find(Of Button)(form, "cmdStart").Enabled)
+
+        ' The progress lines of the run before do not count for this one.
+        Find(Of TextBox)(form, "txtFilename").Text = TempFile("empty.hex", 0)
+        start.PerformClick()
+        Assert.True(WaitFor(Function() start.Enabled))
+        Assert.Equal("Failed!.. see resuts window", response.Text)
         form.Dispose()
     End Sub
 
@@ -65,9 +86,12 @@ Public Class SerialFlashTests
         Find(Of TextBox)(dialog, "txtBinFile").Text = firmware
         Dim button As Button = Find(Of Button)(dialog, "cmdCancel")
         button.PerformClick()
+        ' The window is busy for a while, so the tool's lines queue up and it exits before they are read.
+        Threading.Thread.Sleep(1000)
 
         Dim response As Label = Find(Of Label)(dialog, "lblResponse")
         Assert.True(WaitFor(Function() button.Enabled))
+        Assert.Contains("Wrote 4000 bytes at 0x10000", Find(Of TextBox)(dialog, "tbresult").Text)
         Assert.Equal("Firmware successfully loaded.", response.Text)
         Assert.Equal("&OK", button.Text)
         Assert.Equal(100, Find(Of ProgressBar)(dialog, "pbFirmware").Value)
@@ -78,16 +102,32 @@ Public Class SerialFlashTests
     End Sub
 
     <Fact>
-    Public Sub DialogFailsWithoutProgressAndRefusesWithoutFile()
+    Public Sub DialogFailsWhenEsptoolFailsOrGivesNoProgressAndRefusesWithoutFile()
         Dim dialog As RenraLia.frmFWUpdate = Open(Of RenraLia.frmFWUpdate)()
         Dim button As Button = Find(Of Button)(dialog, "cmdCancel")
         Assert.Equal("No firmware.", ClickThrough(button))
 
+        ' The tool stops with an error after some progress.
+        StartLongFlash(dialog, "txtBinFile", "cmdCancel", "PROGRESS:")
+        OnFlasher("pkill", "esptool.exe")
+        Assert.True(WaitFor(Function() button.Enabled))
+        Assert.Equal("Firmware update failed...", Find(Of Label)(dialog, "lblResponse").Text)
+
+        ' The progress lines of the run before do not count for this one.
         Find(Of TextBox)(dialog, "txtBinFile").Text = TempFile("empty.bin", 0)
         button.PerformClick()
         Assert.True(WaitFor(Function() button.Enabled))
         Assert.Equal("Firmware update failed...", Find(Of Label)(dialog, "lblResponse").Text)
         Assert.Equal("Start Update", button.Text)
         dialog.Dispose()
+    End Sub
+
+    <Fact>
+    Public Sub ClosingTheDialogStopsTheTool()
+        Dim dialog As RenraLia.frmFWUpdate = Open(Of RenraLia.frmFWUpdate)()
+        StartLongFlash(dialog, "txtBinFile", "cmdCancel", "PROGRESS:")
+        dialog.Close()
+        Threading.Thread.Sleep(500)
+        Assert.Equal(1, OnFlasher("pgrep", "esptool.exe"))
     End Sub
 End Class

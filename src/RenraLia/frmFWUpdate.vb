@@ -20,8 +20,8 @@ Public Class frmFWUpdate
     Private Sub MyCustomCommand(output As String)
         tbresult.Text = tbresult.Text & output & vbCrLf
         If output IsNot Nothing AndAlso output.StartsWith("PROGRESS:") Then
-            ' Success is judged by this flag, so an exit with no progress line counts as a
-            ' failure.
+            ' Success needs this flag as well as a zero exit code, so an exit with no progress line
+            ' counts as a failure.
             _done = True
             ' A line such as "PROGRESS:42 %" gives args(1) = "42 %" and corri(0) = "42", so the
             ' bar shows 42 of its default maximum of 100.
@@ -31,11 +31,10 @@ Public Class frmFWUpdate
             pbFirmware.Value = nummy
             lblResponse.Text = "Uploading firmware, please wait..."
         End If
-        ' The executor sends this marker once it finds the process has exited; the real exit code
-        ' is not read.
-        If output = "EXIT_CODE:0" Then
+        ' The executor sends this marker, with the tool's exit code, once the tool's output has ended.
+        If output IsNot Nothing AndAlso output.StartsWith("EXIT_CODE:") Then
 
-            If _done Then
+            If _done AndAlso output = "EXIT_CODE:0" Then
                 lblResponse.Text = "Firmware successfully loaded."
                 cmdCancel.Enabled = True
                 cmdCancel.Text = "&OK"
@@ -60,6 +59,7 @@ Public Class frmFWUpdate
             cmdCancel.Enabled = False
             lblResponse.Text = "Starting..."
             pbFirmware.Value = 0
+            _done = False
             ' The file path is quoted so that spaces in it survive, and the image is written at
             ' offset 0x10000.
             _commandExecutor.Execute(Application.StartupPath & "/bins/host_win32/esptool.exe", "--chip esp32 --port " & cmbPorts.Text & " write_flash 0x10000 """ & txtBinFile.Text & """")
@@ -89,12 +89,16 @@ Public Class frmFWUpdate
     End Sub
 
     Private Sub cmdOpenBin_Click(sender As System.Object, e As System.EventArgs) Handles cmdOpenBin.Click
-        Dim blah As New OpenFileDialog
-        blah.Filter = "Firmware Binary (*.bin)|*.bin"
-        blah.ShowDialog()
-        ' A cancelled dialog leaves FileName empty, which the File.Exists check in cmdCancel_Click
-        ' rejects.
-        txtBinFile.Text = blah.FileName
+        Using blah As New OpenFileDialog
+            blah.Filter = "Firmware Binary (*.bin)|*.bin"
+            ' A cancelled dialog keeps the file picked before.
+            If blah.ShowDialog() = DialogResult.OK Then txtBinFile.Text = blah.FileName
+        End Using
+    End Sub
+
+    Private Sub frmFWUpdate_FormClosed(sender As System.Object, e As FormClosedEventArgs) Handles MyBase.FormClosed
+        ' Closing stops a tool that is still running, and no later line reaches the closed form.
+        _commandExecutor.Dispose()
     End Sub
 
     Public Class CommandExecutor : Implements IDisposable
@@ -114,13 +118,15 @@ Public Class frmFWUpdate
             _process.BeginOutputReadLine()
         End Sub
         Private Sub _process_OutputDataReceived(sender As Object, e As DataReceivedEventArgs) Handles _process.OutputDataReceived
-            ' The exit marker goes out before the line that carried it, and clearing _process lets
-            ' Execute run again. The end of the output (e.Data Nothing) counts as the exit, which may
-            ' not be seen yet then.
-            If e.Data Is Nothing OrElse _process.HasExited Then
+            ' The end of the output (e.Data Nothing) comes after every line the tool wrote, so the exit
+            ' is taken there and its code goes out in the marker. Clearing _process lets Execute run
+            ' again.
+            If e.Data Is Nothing Then
+                _process.WaitForExit(Integer.MaxValue)
+                Dim exitCode As Integer = _process.ExitCode
                 _process.Dispose()
                 _process = Nothing
-                RaiseEvent OutputRead("EXIT_CODE:0")
+                RaiseEvent OutputRead("EXIT_CODE:" & exitCode)
             End If
             RaiseEvent OutputRead(e.Data)
         End Sub
@@ -128,7 +134,10 @@ Public Class frmFWUpdate
             If Not _disposed Then
                 If disposing Then
                     If _process IsNot Nothing Then
-                        _process.Kill()
+                        ' The handler goes first, so the end of output that the kill brings reaches
+                        ' no closed form.
+                        RemoveHandler _process.OutputDataReceived, AddressOf _process_OutputDataReceived
+                        If Not _process.HasExited Then _process.Kill()
                         _process.Dispose()
                         _process = Nothing
                     End If

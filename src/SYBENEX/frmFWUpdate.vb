@@ -46,10 +46,11 @@ Public Class frmFWUpdate
                 lblResponse.Text = "Running..."
             End If
 
-            ' This line comes from CommandExecutor once the process exits, not from the flasher.
-            ' The run counts as success only if at least one "SC_" progress line was seen.
-            If output = "Flash Complete" Then
-                If toolRunning Then
+            ' These lines come from CommandExecutor once the flasher's output ends, not from the
+            ' flasher: "Flash Complete" for a zero exit code, else "Flash Failed". The run counts as
+            ' success only if it completed and at least one "SC_" progress line was seen.
+            If output = "Flash Complete" OrElse output = "Flash Failed" Then
+                If toolRunning AndAlso output = "Flash Complete" Then
                     lblResponse.Text = "Success! Please cycle power on your board."
                     cmdStart.Enabled = True
                     cmdClose.Enabled = True
@@ -125,6 +126,7 @@ Public Class frmFWUpdate
         cmdClose.Enabled = False
         lblResponse.Text = "Initializing..."
         pbFirmware.Value = 0
+        toolRunning = False
 
         If Not IsWebUI Then 'FirmwareRadio
             If ConnType = 0 Then
@@ -175,7 +177,7 @@ Public Class frmFWUpdate
 
     Private Sub WC_UploadFileCompleted(ByVal sender As Object, ByVal e As System.Net.UploadFileCompletedEventArgs) Handles WC.UploadFileCompleted
         pbFirmware.Value = 0
-        lblResponse.Text = "Please cyle power on your board."
+        lblResponse.Text = If(e.Error Is Nothing, "Please cyle power on your board.", "Failed! Please re-check IP Address.")
         cmdStart.Enabled = True
         cmdClose.Enabled = True
     End Sub
@@ -294,10 +296,10 @@ Public Class frmFWUpdate
             Dim response As Net.Http.HttpResponseMessage = httpClient.PostAsync(
                 posturl, formDataContent).Result
             isTracking = False
-            ' Any HTTP response reaching this point reports success. Only an exception, such as a
-            ' refused connection, reports failure.
-            tStatus()
+            ' An HTTP error status, like an exception such as a refused connection, reports failure.
+            tStatus(response.IsSuccessStatusCode)
         Catch ex As Exception
+            isTracking = False
             tStatus(False)
         End Try
     End Sub
@@ -372,9 +374,8 @@ Public Class frmFWUpdate
         Try
             Dim SerQuery As New System.Management.ManagementObjectSearcher("SELECT * FROM Win32_SerialPort")
             For Each port As System.Management.ManagementObject In SerQuery.Get()
-                ' A space is inserted before "COM" in the port name, for example "COM3" becomes "
-                ' COM3".
-                comList.Add(port("Description") & " " & port("Name").ToString.Replace("COM", " COM"))
+                ' The port name comes first, for example "COM3 Communications Port".
+                comList.Add(port("DeviceID") & " " & port("Description"))
             Next
 
             Return comList
@@ -403,10 +404,11 @@ Public Class frmFWUpdate
                     ' The WMI query is broad, but only names containing "USB-SERIAL CH340" are
                     ' kept, compared case-insensitively.
                     If CType(mObj.Properties("Name").Value, String).ToUpper().Contains(searchForName.ToUpper()) Then
-                        ' Names look like "USB-SERIAL CH340 (COM3)". A name without " (" makes
-                        ' tmpArr(1) throw, and RePopulateCom treats that as an empty result.
+                        ' Names look like "USB-SERIAL CH340 (COM3)", which gives "COM3 USB-SERIAL CH340".
+                        ' A name without " (" makes tmpArr(1) throw, and RePopulateCom treats that as
+                        ' an empty result.
                         Dim tmpArr() As String = Split(mObj.Properties("Name").Value.ToString, " (")
-                        Dim strPort As String = tmpArr(1).Replace("COM", "") & " " & tmpArr(0).Trim
+                        Dim strPort As String = tmpArr(1).Replace(")", "") & " " & tmpArr(0).Trim
                         comList.Add(strPort)
                     End If
                 End If
@@ -459,6 +461,11 @@ Public Class frmFWUpdate
 
     Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
         Process.Start("http://vendor.example?HWTM_Info")
+    End Sub
+
+    Private Sub frmFWUpdate_FormClosed(sender As Object, e As FormClosedEventArgs) Handles Me.FormClosed
+        ' Closing stops a flasher that is still running, and no later line reaches the closed form.
+        _commandExecutor.Dispose()
     End Sub
 
     Private Sub cmdClose_Click(sender As Object, e As EventArgs) Handles cmdClose.Click
@@ -529,18 +536,20 @@ Public Class frmFWUpdate
         End Sub
 
         ''' <summary>
-        ''' The flasher has exited, or its output has ended. This clears _process so Execute can run
-        ''' again, and raises a synthetic "Flash Complete" before forwarding the final line. At end of
-        ''' stream that final line's e.Data is Nothing, which is why ProcessOutputLine guards against
-        ''' Nothing; the exit may not be seen yet then, so the end of stream counts as the exit.
+        ''' The flasher's output has ended (e.Data Nothing, after every line it wrote). This waits for
+        ''' its exit, clears _process so Execute can run again, and raises a synthetic "Flash
+        ''' Complete" (exit code 0) or "Flash Failed" before forwarding that final Nothing, which is
+        ''' why ProcessOutputLine guards against Nothing.
         ''' </summary>
         Private Sub OutputDataReceived(sender As Object, e As DataReceivedEventArgs) Handles _process.OutputDataReceived
 
-            If e.Data Is Nothing OrElse _process.HasExited Then
+            If e.Data Is Nothing Then
+                _process.WaitForExit(Integer.MaxValue)
+                Dim exitCode As Integer = _process.ExitCode
                 _process.Dispose()
                 _process = Nothing
 
-                RaiseEvent OutputRead("Flash Complete")
+                RaiseEvent OutputRead(If(exitCode = 0, "Flash Complete", "Flash Failed"))
             End If
 
             RaiseEvent OutputRead(e.Data)
@@ -549,9 +558,11 @@ Public Class frmFWUpdate
         Protected Overridable Sub Dispose(disposing As Boolean)
             If Not Me.disposed Then
                 If disposing AndAlso _process IsNot Nothing Then
-                    ' _process is still set only while the flasher has not been seen to exit, so
-                    ' it is killed rather than left running.
-                    _process.Kill()
+                    ' _process is still set until the flasher's output has ended, so a flasher that
+                    ' has not exited yet is killed rather than left running. Its handler goes first,
+                    ' so the end of output that the kill brings is not taken as a finished run.
+                    RemoveHandler _process.OutputDataReceived, AddressOf OutputDataReceived
+                    If Not _process.HasExited Then _process.Kill()
                     _process.Dispose()
                     _process = Nothing
                 End If
