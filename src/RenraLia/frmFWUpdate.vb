@@ -122,6 +122,7 @@ Public Class frmFWUpdate
             ' is taken there and its code goes out in the marker. Clearing _process lets Execute run
             ' again.
             If e.Data Is Nothing Then
+                ' A finite wait: WaitForExit() would also wait for this very end of output.
                 _process.WaitForExit(Integer.MaxValue)
                 Dim exitCode As Integer = _process.ExitCode
                 _process.Dispose()

@@ -544,6 +544,7 @@ Public Class frmFWUpdate
         Private Sub OutputDataReceived(sender As Object, e As DataReceivedEventArgs) Handles _process.OutputDataReceived
 
             If e.Data Is Nothing Then
+                ' A finite wait: WaitForExit() would also wait for this very end of output.
                 _process.WaitForExit(Integer.MaxValue)
                 Dim exitCode As Integer = _process.ExitCode
                 _process.Dispose()
