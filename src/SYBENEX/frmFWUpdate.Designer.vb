@@ -36,9 +36,9 @@ Partial Class frmFWUpdate
         Me.Label3 = New System.Windows.Forms.Label()
         Me.pnlFileType = New System.Windows.Forms.Panel()
         Me.radWebUI = New System.Windows.Forms.RadioButton()
-        Me.FirmwareRadio = New System.Windows.Forms.RadioButton()
+        Me.radFW = New System.Windows.Forms.RadioButton()
         Me.Label5 = New System.Windows.Forms.Label()
-        Me.IpPanel = New System.Windows.Forms.Panel()
+        Me.pnlIP = New System.Windows.Forms.Panel()
         Me.radWebClient = New System.Windows.Forms.RadioButton()
         Me.radWebRequest = New System.Windows.Forms.RadioButton()
         Me.Label6 = New System.Windows.Forms.Label()
@@ -48,7 +48,7 @@ Partial Class frmFWUpdate
         Me.cmdBrowse = New SButton.CButton()
         Me.txtFilename = New System.Windows.Forms.TextBox()
         Me.Label2 = New System.Windows.Forms.Label()
-        Me.IpRadio = New System.Windows.Forms.RadioButton()
+        Me.radIP = New System.Windows.Forms.RadioButton()
         Me.radComPort = New System.Windows.Forms.RadioButton()
         Me.Label1 = New System.Windows.Forms.Label()
         Me.pnlUpdate = New System.Windows.Forms.Panel()
@@ -59,7 +59,7 @@ Partial Class frmFWUpdate
         Me.pnlMain.SuspendLayout()
         Me.pnlComPort.SuspendLayout()
         Me.pnlFileType.SuspendLayout()
-        Me.IpPanel.SuspendLayout()
+        Me.pnlIP.SuspendLayout()
         Me.pnlUpdate.SuspendLayout()
         CType(Me.pbLogo, System.ComponentModel.ISupportInitialize).BeginInit()
         Me.SuspendLayout()
@@ -103,11 +103,11 @@ Partial Class frmFWUpdate
         Me.pnlMain.Controls.Add(Me.tbresult)
         Me.pnlMain.Controls.Add(Me.pnlComPort)
         Me.pnlMain.Controls.Add(Me.pnlFileType)
-        Me.pnlMain.Controls.Add(Me.IpPanel)
+        Me.pnlMain.Controls.Add(Me.pnlIP)
         Me.pnlMain.Controls.Add(Me.cmdBrowse)
         Me.pnlMain.Controls.Add(Me.txtFilename)
         Me.pnlMain.Controls.Add(Me.Label2)
-        Me.pnlMain.Controls.Add(Me.IpRadio)
+        Me.pnlMain.Controls.Add(Me.radIP)
         Me.pnlMain.Controls.Add(Me.radComPort)
         Me.pnlMain.Controls.Add(Me.Label1)
         Me.pnlMain.Controls.Add(Me.pnlUpdate)
@@ -196,7 +196,7 @@ Partial Class frmFWUpdate
         '
         Me.pnlFileType.BackColor = System.Drawing.Color.Transparent
         Me.pnlFileType.Controls.Add(Me.radWebUI)
-        Me.pnlFileType.Controls.Add(Me.FirmwareRadio)
+        Me.pnlFileType.Controls.Add(Me.radFW)
         Me.pnlFileType.Controls.Add(Me.Label5)
         Me.pnlFileType.Location = New System.Drawing.Point(23, 222)
         Me.pnlFileType.Name = "pnlFileType"
@@ -217,20 +217,20 @@ Partial Class frmFWUpdate
         Me.radWebUI.Text = "Web UI"
         Me.radWebUI.UseVisualStyleBackColor = False
         '
-        'FirmwareRadio
+        'radFW
         '
-        Me.FirmwareRadio.AutoSize = True
-        Me.FirmwareRadio.BackColor = System.Drawing.Color.Transparent
-        Me.FirmwareRadio.Checked = True
-        Me.FirmwareRadio.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.FirmwareRadio.ForeColor = System.Drawing.Color.Gold
-        Me.FirmwareRadio.Location = New System.Drawing.Point(112, 10)
-        Me.FirmwareRadio.Name = "radFW"
-        Me.FirmwareRadio.Size = New System.Drawing.Size(98, 23)
-        Me.FirmwareRadio.TabIndex = 33
-        Me.FirmwareRadio.TabStop = True
-        Me.FirmwareRadio.Text = "Firmware"
-        Me.FirmwareRadio.UseVisualStyleBackColor = False
+        Me.radFW.AutoSize = True
+        Me.radFW.BackColor = System.Drawing.Color.Transparent
+        Me.radFW.Checked = True
+        Me.radFW.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.radFW.ForeColor = System.Drawing.Color.Gold
+        Me.radFW.Location = New System.Drawing.Point(112, 10)
+        Me.radFW.Name = "radFW"
+        Me.radFW.Size = New System.Drawing.Size(98, 23)
+        Me.radFW.TabIndex = 33
+        Me.radFW.TabStop = True
+        Me.radFW.Text = "Firmware"
+        Me.radFW.UseVisualStyleBackColor = False
         '
         'Label5
         '
@@ -244,20 +244,20 @@ Partial Class frmFWUpdate
         Me.Label5.TabIndex = 32
         Me.Label5.Text = "File Type"
         '
-        'IpPanel
+        'pnlIP
         '
-        Me.IpPanel.BackColor = System.Drawing.Color.Transparent
-        Me.IpPanel.Controls.Add(Me.radWebClient)
-        Me.IpPanel.Controls.Add(Me.radWebRequest)
-        Me.IpPanel.Controls.Add(Me.Label6)
-        Me.IpPanel.Controls.Add(Me.txtIP)
-        Me.IpPanel.Controls.Add(Me.cmdIPALert)
-        Me.IpPanel.Controls.Add(Me.Label4)
-        Me.IpPanel.Location = New System.Drawing.Point(23, 129)
-        Me.IpPanel.Name = "pnlIP"
-        Me.IpPanel.Size = New System.Drawing.Size(404, 87)
-        Me.IpPanel.TabIndex = 33
-        Me.IpPanel.Visible = False
+        Me.pnlIP.BackColor = System.Drawing.Color.Transparent
+        Me.pnlIP.Controls.Add(Me.radWebClient)
+        Me.pnlIP.Controls.Add(Me.radWebRequest)
+        Me.pnlIP.Controls.Add(Me.Label6)
+        Me.pnlIP.Controls.Add(Me.txtIP)
+        Me.pnlIP.Controls.Add(Me.cmdIPALert)
+        Me.pnlIP.Controls.Add(Me.Label4)
+        Me.pnlIP.Location = New System.Drawing.Point(23, 129)
+        Me.pnlIP.Name = "pnlIP"
+        Me.pnlIP.Size = New System.Drawing.Size(404, 87)
+        Me.pnlIP.TabIndex = 33
+        Me.pnlIP.Visible = False
         '
         'radWebClient
         '
@@ -367,18 +367,18 @@ Partial Class frmFWUpdate
         Me.Label2.TabIndex = 28
         Me.Label2.Text = "Filename to upload"
         '
-        'IpRadio
+        'radIP
         '
-        Me.IpRadio.AutoSize = True
-        Me.IpRadio.BackColor = System.Drawing.Color.Transparent
-        Me.IpRadio.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.IpRadio.ForeColor = System.Drawing.Color.Gold
-        Me.IpRadio.Location = New System.Drawing.Point(233, 106)
-        Me.IpRadio.Name = "radIP"
-        Me.IpRadio.Size = New System.Drawing.Size(109, 23)
-        Me.IpRadio.TabIndex = 27
-        Me.IpRadio.Text = "Ethernet IP"
-        Me.IpRadio.UseVisualStyleBackColor = False
+        Me.radIP.AutoSize = True
+        Me.radIP.BackColor = System.Drawing.Color.Transparent
+        Me.radIP.Font = New System.Drawing.Font("Microsoft Sans Serif", 12.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.radIP.ForeColor = System.Drawing.Color.Gold
+        Me.radIP.Location = New System.Drawing.Point(233, 106)
+        Me.radIP.Name = "radIP"
+        Me.radIP.Size = New System.Drawing.Size(109, 23)
+        Me.radIP.TabIndex = 27
+        Me.radIP.Text = "Ethernet IP"
+        Me.radIP.UseVisualStyleBackColor = False
         '
         'radComPort
         '
@@ -483,8 +483,8 @@ Partial Class frmFWUpdate
         Me.pnlComPort.PerformLayout()
         Me.pnlFileType.ResumeLayout(False)
         Me.pnlFileType.PerformLayout()
-        Me.IpPanel.ResumeLayout(False)
-        Me.IpPanel.PerformLayout()
+        Me.pnlIP.ResumeLayout(False)
+        Me.pnlIP.PerformLayout()
         Me.pnlUpdate.ResumeLayout(False)
         CType(Me.pbLogo, System.ComponentModel.ISupportInitialize).EndInit()
         Me.ResumeLayout(False)
@@ -498,7 +498,7 @@ Partial Class frmFWUpdate
     Friend WithEvents pnlMain As Panel
     Friend WithEvents pnlUpdate As Panel
     Friend WithEvents pbLogo As PictureBox
-    Friend WithEvents IpPanel As Panel
+    Friend WithEvents pnlIP As Panel
     Friend WithEvents txtIP As TextBox
     Friend WithEvents cmdIPALert As SButton.CButton
     Friend WithEvents Label4 As Label
@@ -509,12 +509,12 @@ Partial Class frmFWUpdate
     Friend WithEvents cmdBrowse As SButton.CButton
     Friend WithEvents txtFilename As TextBox
     Friend WithEvents Label2 As Label
-    Friend WithEvents IpRadio As RadioButton
+    Friend WithEvents radIP As RadioButton
     Friend WithEvents radComPort As RadioButton
     Friend WithEvents Label1 As Label
     Friend WithEvents pnlFileType As Panel
     Friend WithEvents radWebUI As RadioButton
-    Friend WithEvents FirmwareRadio As RadioButton
+    Friend WithEvents radFW As RadioButton
     Friend WithEvents Label5 As Label
     Friend WithEvents opFile As OpenFileDialog
     Friend WithEvents cmdClose As SButton.CButton

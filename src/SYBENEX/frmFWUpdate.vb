@@ -109,7 +109,7 @@ Public Class frmFWUpdate
             IPAddr = txtIP.Text
         End If
 
-        If FirmwareRadio.Checked Then
+        If radFW.Checked Then
             IsWebUI = False
         Else
             ' EndsWith is case-sensitive here, so ".BIN" is rejected.
@@ -128,7 +128,7 @@ Public Class frmFWUpdate
         pbFirmware.Value = 0
         toolRunning = False
 
-        If Not IsWebUI Then 'FirmwareRadio
+        If Not IsWebUI Then 'radFW
             If ConnType = 0 Then
                 'USB File Update
                 _commandExecutor.Execute(Application.StartupPath & "\FW\DSUX_4.exe", "-f " & """" & ComPort & """ " & tch & FWFilename & tch)
@@ -308,21 +308,21 @@ Public Class frmFWUpdate
         ' Web UI flashing needs the network, so choosing Com Port disables it and falls back to
         ' Firmware.
         Me.SuspendLayout()
-        IpPanel.Visible = Not radComPort.Checked
+        pnlIP.Visible = Not radComPort.Checked
         pnlComPort.Visible = radComPort.Checked
 
         radWebUI.Enabled = Not radComPort.Checked
         If Not radWebUI.Enabled Then
             radWebUI.Checked = False
-            FirmwareRadio.Checked = True
+            radFW.Checked = True
         End If
         Me.ResumeLayout()
     End Sub
 
     Private Sub frmFWUpdate_Shown(sender As Object, e As EventArgs) Handles Me.Shown
-        ' The designer places pnlComPort off to the right. It is moved onto IpPanel's position so
+        ' The designer places pnlComPort off to the right. It is moved onto pnlIP's position so
         ' the two panels swap in one place.
-        pnlComPort.Location = IpPanel.Location
+        pnlComPort.Location = pnlIP.Location
         pnlComPort.Visible = True
     End Sub
 
