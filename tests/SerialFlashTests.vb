@@ -84,7 +84,7 @@ Public Class SerialFlashTests
         Dim dialog As RenraLia.frmFWUpdate = Open(Of RenraLia.frmFWUpdate)()
         Assert.Equal(My.Computer.Ports.SerialPortNames, Find(Of ComboBox)(dialog, "cmbPorts").Items.Cast(Of String)())
         Find(Of TextBox)(dialog, "txtBinFile").Text = firmware
-        Dim button As Button = Find(Of Button)(dialog, "cmdCancel")
+        Dim button As Button = Find(Of Button)(dialog, "cmdStart")
         button.PerformClick()
         ' The window is busy for a while, so the tool's lines queue up and it exits before they are read.
         Threading.Thread.Sleep(1000)
@@ -104,11 +104,11 @@ Public Class SerialFlashTests
     <Fact>
     Public Sub DialogFailsWhenEsptoolFailsOrGivesNoProgressAndRefusesWithoutFile()
         Dim dialog As RenraLia.frmFWUpdate = Open(Of RenraLia.frmFWUpdate)()
-        Dim button As Button = Find(Of Button)(dialog, "cmdCancel")
+        Dim button As Button = Find(Of Button)(dialog, "cmdStart")
         Assert.Equal("No firmware.", ClickThrough(button))
 
         ' The tool stops with an error after some progress.
-        StartLongFlash(dialog, "txtBinFile", "cmdCancel", "PROGRESS:")
+        StartLongFlash(dialog, "txtBinFile", "cmdStart", "PROGRESS:")
         OnFlasher("pkill", "esptool.exe")
         Assert.True(WaitFor(Function() button.Enabled))
         Assert.Equal("Firmware update failed...", Find(Of Label)(dialog, "lblResponse").Text)
@@ -125,7 +125,7 @@ Public Class SerialFlashTests
     <Fact>
     Public Sub ClosingTheDialogStopsTheTool()
         Dim dialog As RenraLia.frmFWUpdate = Open(Of RenraLia.frmFWUpdate)()
-        StartLongFlash(dialog, "txtBinFile", "cmdCancel", "PROGRESS:")
+        StartLongFlash(dialog, "txtBinFile", "cmdStart", "PROGRESS:")
         dialog.Close()
         Threading.Thread.Sleep(500)
         Assert.Equal(1, OnFlasher("pgrep", "esptool.exe"))

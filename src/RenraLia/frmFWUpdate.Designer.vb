@@ -38,7 +38,7 @@ Partial Class frmFWUpdate
         Me.txtBinFile = New System.Windows.Forms.TextBox()
         Me.cmdOpenBin = New SButton.CButton()
         Me.cmdRefresh = New SButton.CButton()
-        Me.cmdCancel = New SButton.CButton()
+        Me.cmdStart = New SButton.CButton()
         Me.Label3 = New System.Windows.Forms.Label()
         Me.pnlMain.SuspendLayout()
         Me.pnlUpdate.SuspendLayout()
@@ -118,7 +118,7 @@ Partial Class frmFWUpdate
         Me.pnlUpdate.BackColor = System.Drawing.Color.DimGray
         Me.pnlUpdate.Controls.Add(Me.lblResponse)
         Me.pnlUpdate.Controls.Add(Me.pbFirmware)
-        Me.pnlUpdate.Controls.Add(Me.cmdCancel)
+        Me.pnlUpdate.Controls.Add(Me.cmdStart)
         Me.pnlUpdate.Dock = System.Windows.Forms.DockStyle.Bottom
         Me.pnlUpdate.Location = New System.Drawing.Point(0, 245)
         Me.pnlUpdate.Name = "pnlUpdate"
@@ -181,16 +181,16 @@ Partial Class frmFWUpdate
         Me.cmdRefresh.Text = "Refresh"
         Me.cmdRefresh.ThemeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
         '
-        'cmdCancel
+        'cmdStart
         '
-        Me.cmdCancel.ButtonTheme = SButton.CButton.Themes.Light
-        Me.cmdCancel.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.cmdCancel.Location = New System.Drawing.Point(179, 89)
-        Me.cmdCancel.Name = "cmdCancel"
-        Me.cmdCancel.Size = New System.Drawing.Size(128, 35)
-        Me.cmdCancel.TabIndex = 1
-        Me.cmdCancel.Text = "Start Update"
-        Me.cmdCancel.ThemeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
+        Me.cmdStart.ButtonTheme = SButton.CButton.Themes.Light
+        Me.cmdStart.Font = New System.Drawing.Font("Arial", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.cmdStart.Location = New System.Drawing.Point(179, 89)
+        Me.cmdStart.Name = "cmdStart"
+        Me.cmdStart.Size = New System.Drawing.Size(128, 35)
+        Me.cmdStart.TabIndex = 1
+        Me.cmdStart.Text = "Start Update"
+        Me.cmdStart.ThemeColor = System.Drawing.Color.FromArgb(CType(CType(192, Byte), Integer), CType(CType(192, Byte), Integer), CType(CType(255, Byte), Integer))
         '
         'Label3
         '
@@ -228,7 +228,7 @@ Partial Class frmFWUpdate
     Friend WithEvents tbresult As System.Windows.Forms.TextBox
     Friend WithEvents pbFirmware As System.Windows.Forms.ProgressBar
     Friend WithEvents lblResponse As System.Windows.Forms.Label
-    Friend WithEvents cmdCancel As SButton.CButton
+    Friend WithEvents cmdStart As SButton.CButton
     Friend WithEvents pnlMain As System.Windows.Forms.Panel
     Friend WithEvents pnlUpdate As System.Windows.Forms.Panel
     Friend WithEvents pbLogo As System.Windows.Forms.PictureBox

@@ -36,27 +36,27 @@ Public Class frmFWUpdate
 
             If _done AndAlso output = "EXIT_CODE:0" Then
                 lblResponse.Text = "Firmware successfully loaded."
-                cmdCancel.Enabled = True
-                cmdCancel.Text = "&OK"
+                cmdStart.Enabled = True
+                cmdStart.Text = "&OK"
             Else
                 lblResponse.Text = "Firmware update failed..."
-                cmdCancel.Text = "Start Update"
-                cmdCancel.Enabled = True
+                cmdStart.Text = "Start Update"
+                cmdStart.Enabled = True
                 pbFirmware.Value = 0
             End If
 
         End If
     End Sub
 
-    Private Sub cmdCancel_Click(sender As System.Object, e As System.EventArgs) Handles cmdCancel.Click
+    Private Sub cmdStart_Click(sender As System.Object, e As System.EventArgs) Handles cmdStart.Click
         If Not System.IO.File.Exists(txtBinFile.Text) Then
             MsgBox("You must select a firmware file to upload!", MsgBoxStyle.Exclamation, "No firmware.")
             Return
         End If
         ' The button text holds the state: after a successful run it reads "&OK", and a click
         ' closes the form.
-        If cmdCancel.Text = "Start Update" Then
-            cmdCancel.Enabled = False
+        If cmdStart.Text = "Start Update" Then
+            cmdStart.Enabled = False
             lblResponse.Text = "Starting..."
             pbFirmware.Value = 0
             _done = False
