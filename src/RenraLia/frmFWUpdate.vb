@@ -13,21 +13,21 @@ Public Class frmFWUpdate
     Private Sub _commandExecutor_OutputRead(output As String) Handles _commandExecutor.OutputRead
         ' OutputDataReceived fires on a worker thread, so each line is marshalled to the UI thread
         ' before any control is touched.
-        Me.Invoke(New OutputCallback(AddressOf MyCustomCommand), output)
+        Me.Invoke(New OutputCallback(AddressOf ProcessOutputLine), output)
     End Sub
 
 
-    Private Sub MyCustomCommand(output As String)
+    Private Sub ProcessOutputLine(output As String)
         tbresult.Text = tbresult.Text & output & vbCrLf
         If output IsNot Nothing AndAlso output.StartsWith("PROGRESS:") Then
             ' Success needs this flag as well as a zero exit code, so an exit with no progress line
             ' counts as a failure.
             _done = True
-            ' A line such as "PROGRESS:42 %" gives args(1) = "42 %" and corri(0) = "42", so the
+            ' A line such as "PROGRESS:42 %" gives fields(1) = "42 %" and words(0) = "42", so the
             ' bar shows 42 of its default maximum of 100.
-            Dim args() As String = Split(output, ":", -1)
-            Dim corri() As String = Split(args(1), " ", -1)
-            Dim nummy As Integer = CInt(corri(0))
+            Dim fields() As String = Split(output, ":", -1)
+            Dim words() As String = Split(fields(1), " ", -1)
+            Dim nummy As Integer = CInt(words(0))
             pbFirmware.Value = nummy
             lblResponse.Text = "Uploading firmware, please wait..."
         End If
@@ -89,10 +89,10 @@ Public Class frmFWUpdate
     End Sub
 
     Private Sub cmdOpenBin_Click(sender As System.Object, e As System.EventArgs) Handles cmdOpenBin.Click
-        Using blah As New OpenFileDialog
-            blah.Filter = "Firmware Binary (*.bin)|*.bin"
+        Using dialog As New OpenFileDialog
+            dialog.Filter = "Firmware Binary (*.bin)|*.bin"
             ' A cancelled dialog keeps the file picked before.
-            If blah.ShowDialog() = DialogResult.OK Then txtBinFile.Text = blah.FileName
+            If dialog.ShowDialog() = DialogResult.OK Then txtBinFile.Text = dialog.FileName
         End Using
     End Sub
 
