@@ -1,5 +1,3 @@
-Imports SButton.CButton
-
 Namespace RenraLia
 <Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
 Partial Class frmFWUpdate

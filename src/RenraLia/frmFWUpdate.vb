@@ -27,8 +27,7 @@ Public Class frmFWUpdate
             ' bar shows 42 of its default maximum of 100.
             Dim fields() As String = Split(output, ":", -1)
             Dim words() As String = Split(fields(1), " ", -1)
-            Dim nummy As Integer = CInt(words(0))
-            pbFirmware.Value = nummy
+            pbFirmware.Value = CInt(words(0))
             lblResponse.Text = "Uploading firmware, please wait..."
         End If
         ' The executor sends this marker, with the tool's exit code, once the tool's output has ended.

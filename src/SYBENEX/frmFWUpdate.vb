@@ -86,7 +86,6 @@ Public Class frmFWUpdate
             Exit Sub
         End If
 
-        Dim tch As String = """"
         FWFilename = txtFilename.Text
 
         If radComPort.Checked Then
@@ -99,7 +98,7 @@ Public Class frmFWUpdate
             ConnType = 0
             ' The first space-separated token of the entry is passed to the flasher. A legacy
             ' entry "COM3 (USB Device)" gives "COM3".
-            ComPort = cmbPorts.Text.ToString.Split(" "c)(0).ToString.Trim
+            ComPort = cmbPorts.Text.Split(" "c)(0).Trim
         Else
             If txtIP.Text = "" Then
                 MsgBox("Please select an IP Address before continuing.", MsgBoxStyle.Exclamation, "Select IP Address!")
@@ -131,7 +130,7 @@ Public Class frmFWUpdate
         If Not IsWebUI Then 'radFW
             If ConnType = 0 Then
                 'USB File Update
-                _commandExecutor.Execute(Application.StartupPath & "\FW\DSUX_4.exe", "-f " & """" & ComPort & """ " & tch & FWFilename & tch)
+                _commandExecutor.Execute(Application.StartupPath & "\FW\DSUX_4.exe", "-f """ & ComPort & """ """ & FWFilename & """")
             Else
                 'Network Update
                 lblResponse.Text = "Please wait while the new firmware is uploaded."
@@ -163,7 +162,6 @@ Public Class frmFWUpdate
 
     Private Sub UploadFileUI(ByVal FWFilename As String, ByVal UpdateURL As String)
         lblResponse.Text = "Sending Command1..."
-        Dim FI As New FileInfo(FWFilename)
 
         ' Web UI files are posted to /upload, and firmware goes to /update.
         Dim putUrl = "http://" & UpdateURL & "/upload"
@@ -239,7 +237,6 @@ Public Class frmFWUpdate
 
     Private Sub UploadFile(ByVal FWFilename As String, ByVal UpdateURL As String)
         lblResponse.Text = "Updating Firmware..."
-        Dim FI As New FileInfo(FWFilename)
 
         Dim putUrl = "http://" & UpdateURL & "/update"
         Try
@@ -251,7 +248,6 @@ Public Class frmFWUpdate
     End Sub
 
     Public Sub UploadFile2(ByVal FWFilename As String, ByVal UpdateURL As String)
-        Dim filepath As String = FWFilename
         ' ".bin" is appended to the file name, so "fw.bin" is sent as "/upload/fw.bin.bin".
         Dim FileName As String = "/upload/" & IO.Path.GetFileName(FWFilename) & ".bin"
         Dim fieldName = "/update?file=" & IO.Path.GetFileName(FWFilename) & ".bin"
@@ -262,7 +258,7 @@ Public Class frmFWUpdate
             posturl = "http://" & UpdateURL & "/upload"
         End If
 
-        Dim FI As New FileInfo(filepath)
+        Dim FI As New FileInfo(FWFilename)
         Dim FileSize As Long = FI.Length
 
         Dim httpClient As New Net.Http.HttpClient()
@@ -277,7 +273,7 @@ Public Class frmFWUpdate
         formDataContent.Add(httpContent)
 
         'Ref: https://stackoverflow.com/questions/31731578/what-is-the-correct-net-http-httpclient-usage-for-larger-file-uploads
-        Dim fs As FileStream = File.OpenRead(filepath)
+        Dim fs As FileStream = File.OpenRead(FWFilename)
         Dim streamContent As New Net.Http.StreamContent(fs)
         streamContent.Headers.ContentDisposition = New Net.Http.Headers.ContentDispositionHeaderValue("form-data") With {
             .Name = "file",
@@ -490,7 +486,6 @@ Public Class frmFWUpdate
     End Sub
 
     Private Sub cmdExpand_Click(sender As Object, e As EventArgs) Handles cmdExpand.Click
-        Dim intX As Integer = Me.Location.X
         If cmdExpand.Text = "◀" Then
             cmdExpand.Text = "▶"
             ' Collapsing and expanding shifts the form by half the width difference (969 - 448 =
